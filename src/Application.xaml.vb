@@ -6,7 +6,7 @@ Imports System.Windows.Threading
 ''' Runs its Startup handler before the StartupUri main window is created, so DPI awareness and the
 ''' reset prompt happen before any game window exists.
 ''' </summary>
-Class Application
+Class App
 
     'change dpi       
     <DllImport("user32.dll", SetLastError:=True)>
@@ -60,7 +60,7 @@ Class Application
         ' next fallback. A False return does not.
         Try
             Try
-                SetProcessDpiAwarenessContext(Application.DPI_AWARENESS_CONTEXT.DPI_AWARENESS_CONTEXT_PER_MONITOR_AWARE_V2)
+                SetProcessDpiAwarenessContext(App.DPI_AWARENESS_CONTEXT.DPI_AWARENESS_CONTEXT_PER_MONITOR_AWARE_V2)
             Catch
                 Try
                     SetProcessDpiAwareness(PROCESS_DPI_AWARENESS.Process_Per_Monitor_DPI_Aware)

@@ -6,16 +6,19 @@ Imports System.Windows.Threading
 Public Class pgeMenu
     Private tmrStatic As New DispatcherTimer With {.Interval = New TimeSpan(0, 0, 0)}
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub MdiaMusic_Loaded(sender As Object, e As RoutedEventArgs) Handles mdiaMusic.Loaded
         mdiaMusic.Play()
     End Sub
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub MdiaMusic_MediaEnded(sender As Object, e As RoutedEventArgs) Handles mdiaMusic.MediaEnded
         ' Stop rewinds to the start, so Play loops the track.
         mdiaMusic.Stop()
         mdiaMusic.Play()
     End Sub
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub Page_Loaded(sender As Object, e As RoutedEventArgs)
         If My.Settings.GameStarted Then btnNewGame.Content = "_Continue (Night " & My.Settings.Night & ")"
 
@@ -32,6 +35,7 @@ Public Class pgeMenu
         btnNewGame.Focus()
 
         AddHandler tmrStatic.Tick, AddressOf tmrStatic_tick
+        tmrStatic.Start()
     End Sub
 
     Private Sub tmrStatic_tick()
@@ -39,10 +43,12 @@ Public Class pgeMenu
         imgStatic.Source = New ImageSourceConverter().ConvertFromString(System.Windows.Forms.Application.StartupPath & "\Assets\Static_" & New Random().Next(1, 6) & ".png")
     End Sub
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub BtnNewGame_Click(sender As Object, e As RoutedEventArgs) Handles btnNewGame.Click
         NavigationService.Navigate(New pgeGame)
     End Sub
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub BtnGameBar_Click(sender As Object, e As RoutedEventArgs) Handles btnGameBar.Click
         Try
             ' Win is pressed first and released last so it is held while G goes down and up,
@@ -55,13 +61,14 @@ Public Class pgeMenu
         End Try
     End Sub
 
-    Const VK_STARTKEY = 91
-    Const VK_GKEY = 71
-    Const KEYEVENTF_KEYUP = &H2
-    Const KEYEVENTF_KEYDOWN = &H0
+    Const VK_STARTKEY = 91 'WINDOWS KEY
+    Const VK_GKEY = 71 'GBAR SHORTCUT KEY
+    Const KEYEVENTF_KEYUP = &H2 'KEY RELEASE
+    Const KEYEVENTF_KEYDOWN = &H0 'KEY PRESS
 
     Private Declare Sub keybd_event Lib "user32.dll" (ByVal bVk As IntPtr, ByVal bScan As IntPtr, ByVal dwFlags As IntPtr, ByVal dwExtraInfo As IntPtr)
 
+    ' ReSharper disable once InconsistentNaming
     Private Sub pgeMenu_Unloaded(sender As Object, e As RoutedEventArgs) Handles Me.Unloaded
         ' With UnloadedBehavior Manual, leaving the page does not stop playback.
         mdiaMusic.Stop()
@@ -98,6 +105,8 @@ Public Class pgeMenu
     Private Sub BtnReset_Click(sender As Object, e As RoutedEventArgs) Handles btnReset.Click
         If MsgBox("Reset all game data? (Does not include settings)", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             My.Settings.Night = 0
+            ' Navigating to a new menu rebuilds the button text and stars from the changed
+            ' settings.
             NavigationService.Navigate(New pgeMenu)
         End If
     End Sub

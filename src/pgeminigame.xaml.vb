@@ -2,6 +2,11 @@ Imports System.Windows
 Imports System.Windows.Controls
 
 Public Class pgeMinigame
+    Private Sub Page_Loaded(sender As Object, e As RoutedEventArgs)
+        ' Focus inside the page lets the arrow keys reach Page_PreviewKeyDown.
+        btnHitTest.Focus()
+    End Sub
+
     Private Sub Button_Click(sender As Object, e As RoutedEventArgs)
         ' Reports the type of whatever element sits at canvas point (1,1).
         Dim resu As Object = cnvsMain.InputHitTest(New Point(1, 1))

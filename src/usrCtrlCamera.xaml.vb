@@ -3,6 +3,11 @@ Imports System.Windows.Controls
 Imports System.Windows.Media
 Imports System.Windows.Media.Animation
 
+''' <summary>
+''' Camera panel. Exactly one of the eight camera images is visible at a time. Each map button shows
+''' its own image and hides the other seven. imgCAM8 is hidden by every handler and shown by none of
+''' them.
+''' </summary>
 Public Class usrCtrlCamera
     Public CurrentPgeGame As pgeGame
     Public SelectedCamera As Integer
