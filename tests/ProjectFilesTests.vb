@@ -172,7 +172,15 @@ Public Class ProjectFilesTests
         Dim embedded = EmbeddedNames("FNAW.g.resources")
         Dim missing As New List(Of String)
         For Each file In Directory.GetFiles(Src, "*.xaml")
-            For Each element In XDocument.Load(file).Descendants().Where(Function(e) e.Attribute("Source") IsNot Nothing)
+            Dim doc = XDocument.Load(file)
+            Dim code = If(IO.File.Exists(file & ".vb"), IO.File.ReadAllText(file & ".vb"), "")
+            Dim animated = AttributeValues(doc, "Storyboard.TargetName").ToHashSet()
+            ' An Image or MediaElement that is played or animated needs a Source, in its XAML or set by the code.
+            For Each element In doc.Descendants().Where(Function(e) (e.Name.LocalName = "Image" OrElse e.Name.LocalName = "MediaElement") AndAlso e.Attribute("Source") Is Nothing)
+                Dim name = element.Attributes().FirstOrDefault(Function(a) a.Name.LocalName = "Name")?.Value
+                If name IsNot Nothing AndAlso (code.Contains(name & ".Play()") OrElse animated.Contains(name)) AndAlso Not code.Contains(name & ".Source = ") Then missing.Add(Path.GetFileName(file) & ": " & name & " has no Source")
+            Next
+            For Each element In doc.Descendants().Where(Function(e) e.Attribute("Source") IsNot Nothing)
                 Dim source = CStr(element.Attribute("Source"))
                 ' A MediaElement plays a file beside the program; an Image shows a picture embedded in it.
                 Dim found = If(element.Name.LocalName = "MediaElement",
