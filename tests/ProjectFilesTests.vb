@@ -116,8 +116,8 @@ Public Class ProjectFilesTests
     <Fact>
     Sub Pages_that_take_keys_focus_an_element_of_their_own()
         For Each file In CodeBehinds()
-            Dim page = Path.GetFileNameWithoutExtension(file)
-            If Xaml(page).Root.Name.LocalName <> "Page" OrElse Xaml(page).Root.Attribute("PreviewKeyDown") Is Nothing Then Continue For
+            Dim root = Xaml(Path.GetFileNameWithoutExtension(file)).Root
+            If root.Name.LocalName <> "Page" OrElse root.Attribute("PreviewKeyDown") Is Nothing Then Continue For
             Assert.Matches("\w+\.Focus\(\)", IO.File.ReadAllText(file))
         Next
     End Sub
