@@ -118,7 +118,7 @@ Partial Class frmSettings
         '
         Me.btnReload.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnReload.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.HelpProvider1.SetHelpKeyword(Me.btnReload, "Reload all settings from the last time they were saved.")
+        Me.HelpProvider1.SetHelpString(Me.btnReload, "Reload all settings from the last time they were saved.")
         Me.btnReload.Location = New System.Drawing.Point(8, 6)
         Me.btnReload.Margin = New System.Windows.Forms.Padding(2)
         Me.btnReload.Name = "btnReload"

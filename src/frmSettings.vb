@@ -44,6 +44,7 @@ Public Class frmSettings
         Else
             chkAutoGraphicsQuiality.Checked = False
             trkbtrQuiality.Value = My.Settings.GraphicsQuiality
+            trkbtrQuiality.Enabled = True
         End If
 
         If My.Settings.RenderMode = RenderMode.Default Then
@@ -112,8 +113,9 @@ Public Class frmSettings
             trkbtrQuiality.Enabled = False
         Else
             ' A stored Unspecified is outside 1 to 3, so this assignment is skipped and the slider
-            ' keeps its position.
+            ' keeps its position, which is then stored as the fixed quality.
             trkbtrQuiality.Value = My.Settings.GraphicsQuiality
+            My.Settings.GraphicsQuiality = trkbtrQuiality.Value
             trkbtrQuiality.Enabled = True
         End If
 
