@@ -58,6 +58,7 @@ Public Class pgeGame
     Dim CameraOpen As Boolean = False
     Dim FilesLoaded As Integer = 0
     Dim FilesToLoad As Integer = 0
+    Dim FilesQueued As Boolean = False
     Dim CameraOpening As Boolean = False
     Dim MouseOverCameraButton As Boolean = False
     Dim Started As Boolean = False
@@ -211,10 +212,11 @@ Public Class pgeGame
     End Sub
 
     ''' <summary>
-    ''' Takes no parameters so the cheat key and the debug runner can call it directly. Hour 6 or
-    ''' above matches no branch, so later ticks do nothing.
+    ''' Takes no parameters so the cheat key and the debug runner can call it directly. Once Playing
+    ''' is cleared, by 6 AM, Esc or a kill, the clock stops; Hour 6 or above matches no branch.
     ''' </summary>
     Sub tmrTime_Tick()
+        If Not Playing Then Exit Sub
         If Hour = 0 Then
             Hour += 1
             txtTime.Text = "1 AM"
@@ -233,8 +235,8 @@ Public Class pgeGame
         ElseIf Hour = 5 Then
             Hour += 1
             txtTime.Text = "6 AM"
-            ' Clearing Playing stops the angel rolls in tmrGame_Tick, but the timers themselves
-            ' keep running.
+            ' Clearing Playing stops the angel rolls in tmrGame_Tick and the clock; the timers
+            ' themselves run until strybrdDead ends the page.
             Playing = False
             ' Next(1, 5) picks one of strybrdComplete1 to strybrdComplete4.
             Resources("strybrdComplete" & New Random().Next(1, 5)).Begin()
@@ -254,7 +256,9 @@ Public Class pgeGame
         prgssbarLoading.Maximum = FilesToLoad
         prgssbarLoading.Value = FilesLoaded
         Application.DoEvents()
-        If Not FilesLoaded < FilesToLoad Then
+        ' DoEvents in the load loops can open files before all are queued; until FilesQueued is
+        ' set, a met count is only partial.
+        If FilesQueued And Not FilesLoaded < FilesToLoad Then
             ' Completions that arrive after the count is met call Start again; the Started flag in
             ' Start keeps it to one run.
             Start()
@@ -350,6 +354,8 @@ Public Class pgeGame
         Catch
 
         End Try
+        FilesQueued = True
+        If Not FilesLoaded < FilesToLoad Then Start()
     End Sub
 
     Sub Start()
@@ -622,6 +628,13 @@ Public Class pgeGame
 
             End If
             End If
+    End Sub
+
+    ''' <summary>
+    ''' Every sound added to grdBackdrop plays once; MediaEnded bubbles up here and removes it.
+    ''' </summary>
+    Private Sub GrdBackdrop_MediaEnded(sender As Object, e As RoutedEventArgs)
+        grdBackdrop.Children.Remove(e.OriginalSource)
     End Sub
 
     Sub PlaySoundAsset(File As String, Optional Volume As Double = 0.5)
@@ -908,6 +921,11 @@ Public Class pgeGame
     ''' failure.
     ''' </summary>
     Private Sub Storyboard_Completed_4(sender As Object, e As EventArgs)
+        ' The night is over, so its timers stop ticking on this page.
+        tmrTime.Stop()
+        tmrGame.Stop()
+        tmrPower.Stop()
+        tmrStats.Stop()
         Try
             NavigationService.Navigate(New pgeMenu)
         Catch
