@@ -93,7 +93,7 @@ Public Class MainWindow
 
     Private Sub Window_PreviewKeyDown(sender As Object, e As KeyEventArgs)
         If e.Key = Key.F11 Then Fullscreen() 'f11 is for toggle fullscreen
-        If e.Key = Key.Enter And My.Computer.Keyboard.AltKeyDown Then Fullscreen() 'alt+enter is for toggel fullscreen
+        If e.SystemKey = Key.Enter And My.Computer.Keyboard.AltKeyDown Then Fullscreen() 'alt+enter is for toggel fullscreen
 
         'f12 is dev/dia use only
         If e.Key = Key.F12 Then MsgBox(FocusManager.GetFocusedElement(Me).GetType.ToString)
@@ -120,7 +120,9 @@ Public Class MainWindow
             Try
                 'windowed mode, bo set to full screen
                 Dim fadeout As Storyboard = wndFullscreenAnimation1.Resources("strybrdFadeOut")
-                AddHandler fadeout.Completed, Sub() Call FadeOutAnimation_Completed()
+                ' Removed first so repeated toggles keep a single handler.
+                RemoveHandler fadeout.Completed, AddressOf FadeOutAnimation_Completed
+                AddHandler fadeout.Completed, AddressOf FadeOutAnimation_Completed
                 wndFullscreenAnimation1.Show()
                 ' Show activates the overlay, so focus is handed back to keep the shortcuts
                 ' working.
@@ -143,7 +145,7 @@ Public Class MainWindow
         End If
     End Sub
 
-    Public Sub FadeOutAnimation_Completed()
+    Public Sub FadeOutAnimation_Completed(sender As Object, e As EventArgs)
         ' Passing through Normal makes the maximize apply again with no border, so it covers the
         ' whole screen.
         Me.WindowState = WindowState.Normal
