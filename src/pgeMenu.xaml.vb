@@ -72,6 +72,8 @@ Public Class pgeMenu
     Private Sub pgeMenu_Unloaded(sender As Object, e As RoutedEventArgs) Handles Me.Unloaded
         ' With UnloadedBehavior Manual, leaving the page does not stop playback.
         mdiaMusic.Stop()
+        ' Page_Loaded starts the static again if the page is shown again.
+        tmrStatic.Stop()
     End Sub
 
     Private Sub BtnFullscreen_Click(sender As Object, e As RoutedEventArgs) Handles btnFullscreen.Click
@@ -105,6 +107,8 @@ Public Class pgeMenu
     Private Sub BtnReset_Click(sender As Object, e As RoutedEventArgs) Handles btnReset.Click
         If MsgBox("Reset all game data? (Does not include settings)", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             My.Settings.Night = 0
+            My.Settings.GameStarted = False
+            My.Settings.Stars = 0
             ' Navigating to a new menu rebuilds the button text and stars from the changed
             ' settings.
             NavigationService.Navigate(New pgeMenu)
