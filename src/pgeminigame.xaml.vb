@@ -23,9 +23,9 @@ Public Class pgeMinigame
     Private Sub Page_PreviewKeyDown(sender As Object, e As Input.KeyEventArgs)
         ' moving up
         If e.Key = Input.Key.Up Then
-            ' Probes both leading corners one pixel above the square, e.g. at Left 50, Top 50 it
-            ' tests (50,49) and (70,49).
-            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer), Canvas.GetTop(rctPlayer) - 1)) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width, Canvas.GetTop(rctPlayer) - 1)) Is cnvsMain Then
+            ' Probes both leading corners one step (3 pixels) above the square, e.g. at Left 50,
+            ' Top 50 it tests (50,47) and (70,47).
+            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer), Canvas.GetTop(rctPlayer) - 3)) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width, Canvas.GetTop(rctPlayer) - 3)) Is cnvsMain Then
                 Canvas.SetTop(rctPlayer, Canvas.GetTop(rctPlayer) - 3)
             End If
         End If
@@ -33,14 +33,14 @@ Public Class pgeMinigame
         ' moving down
 
         If e.Key = Input.Key.Down Then
-            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer), Canvas.GetTop(rctPlayer) + rctPlayer.Height + 1)) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width, Canvas.GetTop(rctPlayer) + rctPlayer.Height + 1)) Is cnvsMain Then
+            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer), Canvas.GetTop(rctPlayer) + rctPlayer.Height + 3)) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width, Canvas.GetTop(rctPlayer) + rctPlayer.Height + 3)) Is cnvsMain Then
                 Canvas.SetTop(rctPlayer, Canvas.GetTop(rctPlayer) + 3)
             End If
         End If
 
         ' moving left
         If e.Key = Input.Key.Left Then
-            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) - 1, Canvas.GetTop(rctPlayer))) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) - 1, Canvas.GetTop(rctPlayer) + rctPlayer.Height)) Is cnvsMain Then
+            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) - 3, Canvas.GetTop(rctPlayer))) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) - 3, Canvas.GetTop(rctPlayer) + rctPlayer.Height)) Is cnvsMain Then
                 Canvas.SetLeft(rctPlayer, Canvas.GetLeft(rctPlayer) - 3)
             End If
         End If
@@ -48,8 +48,8 @@ Public Class pgeMinigame
 
         ' moving right
         If e.Key = Input.Key.Right Then
-            ' The right edge is Left + Width, so at Left 50 the probes sit at x 71.
-            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width + 1, Canvas.GetTop(rctPlayer))) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width + 1, Canvas.GetTop(rctPlayer) + rctPlayer.Height)) Is cnvsMain Then
+            ' The right edge is Left + Width, so at Left 50 the probes sit at x 73.
+            If cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width + 3, Canvas.GetTop(rctPlayer))) Is cnvsMain And cnvsMain.InputHitTest(New Point(Canvas.GetLeft(rctPlayer) + rctPlayer.Width + 3, Canvas.GetTop(rctPlayer) + rctPlayer.Height)) Is cnvsMain Then
 
                 Canvas.SetLeft(rctPlayer, Canvas.GetLeft(rctPlayer) + 3)
             End If
