@@ -4,7 +4,7 @@ Imports System.Windows.Media
 Imports System.Windows.Threading
 
 Public Class pgeMenu
-    Private tmrStatic As New DispatcherTimer With {.Interval = New TimeSpan(0, 0, 0)}
+    Private tmrStatic As New DispatcherTimer With {.Interval = TimeSpan.Zero}
 
     ' ReSharper disable once InconsistentNaming
     Private Sub MdiaMusic_Loaded(sender As Object, e As RoutedEventArgs) Handles mdiaMusic.Loaded
@@ -53,8 +53,8 @@ Public Class pgeMenu
         Try
             ' Win is pressed first and released last so it is held while G goes down and up,
             ' giving Win+G. Any failure is swallowed so the menu stays usable.
-            keybd_event(VK_STARTKEY, 0, 0, 0)
-            keybd_event(VK_GKEY, 0, 0, 0)
+            keybd_event(VK_STARTKEY, 0, KEYEVENTF_KEYDOWN, 0)
+            keybd_event(VK_GKEY, 0, KEYEVENTF_KEYDOWN, 0)
             keybd_event(VK_GKEY, 0, KEYEVENTF_KEYUP, 0)
             keybd_event(VK_STARTKEY, 0, KEYEVENTF_KEYUP, 0)
         Catch
