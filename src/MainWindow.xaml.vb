@@ -54,7 +54,7 @@ Public Class MainWindow
         Try
             ' This needs the window handle, which exists by Loaded. On failure the menu entry is
             ' skipped and startup continues.
-            Dim src As HwndSource = CType(PresentationSource.FromVisual(Me), HwndSource)
+            Dim src As HwndSource = PresentationSource.FromVisual(Me)
             src.AddHook(New HwndSourceHook(AddressOf WndProc))
             Dim hMenu As IntPtr = GetSystemMenu(New WindowInteropHelper(Me).Handle, False)
             AppendMenu(hMenu, MF_SEPARATOR, 0, String.Empty)
@@ -87,7 +87,7 @@ Public Class MainWindow
         End If
 
         If My.Settings.Mute Then
-            Application.Current.Resources.MergedDictionaries.Add(CType(Application.Current.Resources("Mute"), ResourceDictionary))
+            Application.Current.Resources.MergedDictionaries.Add(Application.Current.Resources("Mute"))
         End If
     End Sub
 
