@@ -9,8 +9,7 @@ Public Class pgeMinigame
 
     Private Sub Button_Click(sender As Object, e As RoutedEventArgs)
         ' Reports the type of whatever element sits at canvas point (1,1).
-        Dim resu As Object = cnvsMain.InputHitTest(New Point(1, 1))
-        MsgBox(resu.GetType().ToString)
+        MsgBox(cnvsMain.InputHitTest(New Point(1, 1)).GetType().ToString)
     End Sub
 
     Private Sub GrdGame_PreviewKeyDown(sender As Object, e As Input.KeyEventArgs) Handles grdGame.PreviewKeyDown
