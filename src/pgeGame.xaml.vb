@@ -620,10 +620,6 @@ Public Class pgeGame
                     Else
                         Camera.imgCAM2.Source = New ImageSourceConverter().ConvertFromString(Application.StartupPath & "\Assets\Rooms\Room2.png")
                     End If
-                    If Angel2Location = 4 Then
-
-                    Else
-                    End If
                 End If
 
             End If
@@ -684,7 +680,6 @@ Public Class pgeGame
             ElseIf Side = 3 Then
                 LeftAngelSeen = True
                 PlayTinyMoveSFX(0.1)
-                imgAngryAngelLeft.Visibility = Visibility.Hidden
                 imgAngryAngelLeft.Visibility = Visibility.Hidden
                 imgJumpscareAngelLeft.Visibility = Visibility.Visible
             End If
