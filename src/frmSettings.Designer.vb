@@ -38,8 +38,8 @@ Partial Class frmSettings
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.lblAccelerometer = New System.Windows.Forms.Label()
-        Me.pnlAccelerometer = New System.Windows.Forms.Panel()
+        Me.lblGraphics = New System.Windows.Forms.Label()
+        Me.pnlGraphics = New System.Windows.Forms.Panel()
         Me.cBoxRenderMode = New System.Windows.Forms.ComboBox()
         Me.trkbtrQuiality = New System.Windows.Forms.TrackBar()
         Me.chkAutoGraphicsQuiality = New System.Windows.Forms.CheckBox()
@@ -51,7 +51,7 @@ Partial Class frmSettings
         Me.ElementHost1 = New System.Windows.Forms.Integration.ElementHost()
         Me.trkBrightness = New System.Windows.Forms.TrackBar()
         Me.lblBrightness = New System.Windows.Forms.Label()
-        Me.pge3DDice = New System.Windows.Forms.TabPage()
+        Me.pgeCheats = New System.Windows.Forms.TabPage()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -66,12 +66,12 @@ Partial Class frmSettings
         Me.pgeGeneral.SuspendLayout()
         Me.Panel3.SuspendLayout()
         Me.Panel4.SuspendLayout()
-        Me.pnlAccelerometer.SuspendLayout()
+        Me.pnlGraphics.SuspendLayout()
         CType(Me.trkbtrQuiality, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage1.SuspendLayout()
         Me.Panel5.SuspendLayout()
         CType(Me.trkBrightness, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.pge3DDice.SuspendLayout()
+        Me.pgeCheats.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.pgeAdvanced.SuspendLayout()
         Me.SuspendLayout()
@@ -146,7 +146,7 @@ Partial Class frmSettings
         '
         Me.TabControl1.Controls.Add(Me.pgeGeneral)
         Me.TabControl1.Controls.Add(Me.TabPage1)
-        Me.TabControl1.Controls.Add(Me.pge3DDice)
+        Me.TabControl1.Controls.Add(Me.pgeCheats)
         Me.TabControl1.Controls.Add(Me.pgeAdvanced)
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabControl1.Location = New System.Drawing.Point(6, 6)
@@ -165,8 +165,8 @@ Partial Class frmSettings
         Me.pgeGeneral.Controls.Add(Me.Panel3)
         Me.pgeGeneral.Controls.Add(Me.Label5)
         Me.pgeGeneral.Controls.Add(Me.Panel4)
-        Me.pgeGeneral.Controls.Add(Me.lblAccelerometer)
-        Me.pgeGeneral.Controls.Add(Me.pnlAccelerometer)
+        Me.pgeGeneral.Controls.Add(Me.lblGraphics)
+        Me.pgeGeneral.Controls.Add(Me.pnlGraphics)
         Me.pgeGeneral.Location = New System.Drawing.Point(4, 29)
         Me.pgeGeneral.Margin = New System.Windows.Forms.Padding(2)
         Me.pgeGeneral.Name = "pgeGeneral"
@@ -261,29 +261,29 @@ Partial Class frmSettings
         Me.Label3.TabIndex = 14
         Me.Label3.Text = resources.GetString("Label3.Text")
         '
-        'lblAccelerometer
+        'lblGraphics
         '
-        Me.lblAccelerometer.AutoSize = True
-        Me.lblAccelerometer.Location = New System.Drawing.Point(24, 12)
-        Me.lblAccelerometer.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
-        Me.lblAccelerometer.Name = "lblAccelerometer"
-        Me.lblAccelerometer.Size = New System.Drawing.Size(66, 20)
-        Me.lblAccelerometer.TabIndex = 0
-        Me.lblAccelerometer.Text = "Graphics"
+        Me.lblGraphics.AutoSize = True
+        Me.lblGraphics.Location = New System.Drawing.Point(24, 12)
+        Me.lblGraphics.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblGraphics.Name = "lblGraphics"
+        Me.lblGraphics.Size = New System.Drawing.Size(66, 20)
+        Me.lblGraphics.TabIndex = 0
+        Me.lblGraphics.Text = "Graphics"
         '
-        'pnlAccelerometer
+        'pnlGraphics
         '
-        Me.pnlAccelerometer.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pnlAccelerometer.Controls.Add(Me.cBoxRenderMode)
-        Me.pnlAccelerometer.Controls.Add(Me.trkbtrQuiality)
-        Me.pnlAccelerometer.Controls.Add(Me.chkAutoGraphicsQuiality)
-        Me.pnlAccelerometer.Controls.Add(Me.Label1)
-        Me.pnlAccelerometer.Controls.Add(Me.Label6)
-        Me.pnlAccelerometer.Location = New System.Drawing.Point(8, 20)
-        Me.pnlAccelerometer.Margin = New System.Windows.Forms.Padding(2)
-        Me.pnlAccelerometer.Name = "pnlAccelerometer"
-        Me.pnlAccelerometer.Size = New System.Drawing.Size(457, 277)
-        Me.pnlAccelerometer.TabIndex = 1
+        Me.pnlGraphics.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlGraphics.Controls.Add(Me.cBoxRenderMode)
+        Me.pnlGraphics.Controls.Add(Me.trkbtrQuiality)
+        Me.pnlGraphics.Controls.Add(Me.chkAutoGraphicsQuiality)
+        Me.pnlGraphics.Controls.Add(Me.Label1)
+        Me.pnlGraphics.Controls.Add(Me.Label6)
+        Me.pnlGraphics.Location = New System.Drawing.Point(8, 20)
+        Me.pnlGraphics.Margin = New System.Windows.Forms.Padding(2)
+        Me.pnlGraphics.Name = "pnlGraphics"
+        Me.pnlGraphics.Size = New System.Drawing.Size(457, 277)
+        Me.pnlGraphics.TabIndex = 1
         '
         'cBoxRenderMode
         '
@@ -425,18 +425,18 @@ Partial Class frmSettings
         Me.lblBrightness.TabIndex = 14
         Me.lblBrightness.Text = "Here you can change the in-game brightness"
         '
-        'pge3DDice
+        'pgeCheats
         '
-        Me.pge3DDice.BackColor = System.Drawing.SystemColors.Window
-        Me.pge3DDice.Controls.Add(Me.Label4)
-        Me.pge3DDice.Controls.Add(Me.Panel2)
-        Me.pge3DDice.Location = New System.Drawing.Point(4, 29)
-        Me.pge3DDice.Margin = New System.Windows.Forms.Padding(4)
-        Me.pge3DDice.Name = "pge3DDice"
-        Me.pge3DDice.Padding = New System.Windows.Forms.Padding(4)
-        Me.pge3DDice.Size = New System.Drawing.Size(472, 536)
-        Me.pge3DDice.TabIndex = 3
-        Me.pge3DDice.Text = "Cheats"
+        Me.pgeCheats.BackColor = System.Drawing.SystemColors.Window
+        Me.pgeCheats.Controls.Add(Me.Label4)
+        Me.pgeCheats.Controls.Add(Me.Panel2)
+        Me.pgeCheats.Location = New System.Drawing.Point(4, 29)
+        Me.pgeCheats.Margin = New System.Windows.Forms.Padding(4)
+        Me.pgeCheats.Name = "pgeCheats"
+        Me.pgeCheats.Padding = New System.Windows.Forms.Padding(4)
+        Me.pgeCheats.Size = New System.Drawing.Size(472, 536)
+        Me.pgeCheats.TabIndex = 3
+        Me.pgeCheats.Text = "Cheats"
         '
         'Label4
         '
@@ -564,16 +564,16 @@ Partial Class frmSettings
         Me.Panel3.ResumeLayout(False)
         Me.Panel3.PerformLayout()
         Me.Panel4.ResumeLayout(False)
-        Me.pnlAccelerometer.ResumeLayout(False)
-        Me.pnlAccelerometer.PerformLayout()
+        Me.pnlGraphics.ResumeLayout(False)
+        Me.pnlGraphics.PerformLayout()
         CType(Me.trkbtrQuiality, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage1.ResumeLayout(False)
         Me.TabPage1.PerformLayout()
         Me.Panel5.ResumeLayout(False)
         Me.Panel5.PerformLayout()
         CType(Me.trkBrightness, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.pge3DDice.ResumeLayout(False)
-        Me.pge3DDice.PerformLayout()
+        Me.pgeCheats.ResumeLayout(False)
+        Me.pgeCheats.PerformLayout()
         Me.Panel2.ResumeLayout(False)
         Me.Panel2.PerformLayout()
         Me.pgeAdvanced.ResumeLayout(False)
@@ -592,15 +592,15 @@ Partial Class frmSettings
     Friend WithEvents Label5 As Label
     Friend WithEvents Panel4 As Panel
     Friend WithEvents Label6 As Label
-    Friend WithEvents lblAccelerometer As Label
-    Friend WithEvents pnlAccelerometer As Panel
+    Friend WithEvents lblGraphics As Label
+    Friend WithEvents pnlGraphics As Panel
     Friend WithEvents pgeAdvanced As TabPage
     Friend WithEvents PropertyGrid1 As PropertyGrid
     Friend WithEvents chkAutoGraphicsQuiality As CheckBox
     Friend WithEvents trkbtrQuiality As TrackBar
     Friend WithEvents Label1 As Label
     Friend WithEvents cBoxRenderMode As ComboBox
-    Friend WithEvents pge3DDice As TabPage
+    Friend WithEvents pgeCheats As TabPage
     Friend WithEvents Label4 As Label
     Friend WithEvents Panel2 As Panel
     Friend WithEvents chkCheats As CheckBox

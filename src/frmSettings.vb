@@ -102,7 +102,7 @@ Public Class frmSettings
         Me.Close()
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles chkAutoGraphicsQuiality.CheckedChanged, chkMute.CheckedChanged
+    Private Sub chkAutoGraphicsQuiality_CheckedChanged(sender As Object, e As EventArgs) Handles chkAutoGraphicsQuiality.CheckedChanged, chkMute.CheckedChanged
 
     End Sub
 
@@ -159,7 +159,7 @@ Public Class frmSettings
         My.Settings.Mute = chkMute.Checked
     End Sub
 
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles trkBrightness.Scroll
+    Private Sub trkBrightness_Scroll(sender As Object, e As EventArgs) Handles trkBrightness.Scroll
         If Loaded Then
             My.Settings.Brightness = trkBrightness.Value
             If Not My.Settings.Brightness < 50 Then
